@@ -204,6 +204,8 @@ Partial Public Class QA
             ' InStr is 1-based and strings are 0-based, so txt(p - 2) is the character before the
             ' match and txt(p + KeyWord.Length - 1) the one after it.
             If p > 1 Then b = ToSkip(txt(p - 2))
+            ' A keyword already coloured inside a longer one, as UNION in UNION ALL, stays as it is.
+            If p > 5 AndAlso Not b Then b = (Mid(txt, p - 5, 5) = "\cf1 ")
             If b Then
                 p += 1
             Else
