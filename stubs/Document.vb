@@ -10,12 +10,12 @@ Public Class Document
         Me.Kind = kind
     End Sub
 
-    ''' <summary>The documents of this kind whose column has the given value.</summary>
-    Friend Function Find(ByVal column As String, ByVal value As String) As List(Of Document)
+    ''' <summary>The documents of this kind, or the one with the given IDDOC.</summary>
+    Friend Function Find(Optional ByVal idDoc As String = Nothing) As List(Of Document)
         Dim docs As New List(Of Document)
-        Using c As SqliteConnection = App.Connect(), cmd As New SqliteCommand("SELECT IDDOC, DOCNO, DOCDATE FROM _1SJOURN WHERE IDDOCDEF = :kind AND " & column & " = :value ORDER BY DOCDATE, DOCNO", c)
+        Using c As SqliteConnection = App.Connect(), cmd As New SqliteCommand("SELECT IDDOC, DOCNO, DOCDATE FROM _1SJOURN WHERE IDDOCDEF = :kind AND IFNULL(:id, IDDOC) = IDDOC ORDER BY DOCDATE, DOCNO", c)
             cmd.Parameters.AddWithValue(":kind", Kind)
-            cmd.Parameters.AddWithValue(":value", value)
+            cmd.Parameters.AddWithValue(":id", If(idDoc, CObj(DBNull.Value)))
             Using r As SqliteDataReader = cmd.ExecuteReader()
                 While r.Read()
                     docs.Add(New Document(App, Kind) With {.IdDoc = r(0).ToString(), .DocNo = r(1).ToString(), .DocDate = r(2).ToString()})
@@ -30,7 +30,7 @@ Public Class Document
         Using f As New Form, lb As New ListBox, ok As New Button, cancel As New Button
             f.Text = title
             lb.Dock = DockStyle.Fill
-            lb.Items.AddRange(Find("IDDOCDEF", Kind).ToArray())
+            lb.Items.AddRange(Find().ToArray())
             ok.Text = "OK"
             ok.DialogResult = DialogResult.OK
             ok.Dock = DockStyle.Bottom

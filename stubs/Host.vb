@@ -89,6 +89,6 @@ Public Class MetaDataWork
 
     Public Function ValueFromDBString(ByVal type As String, ByVal s As String) As Object
         Dim doc As Document = App.CreateObject(type)
-        Return doc.Find("IDDOC", s)(0)
+        Return doc.Find(s)(0)
     End Function
 End Class
