@@ -166,18 +166,22 @@ Partial Public Class QA
     End Sub
     Private Sub lb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim lb As ListBox = CType(sender, ListBox)
+        Dim oldType As String = Params.FocusedItem.SubItems(1).Text
         ' The type is stored first, because the checks below read it back from the item.
         Params.FocusedItem.SubItems(1).Text = lb.Text
         RemoveHandler lb.Click, AddressOf Me.lb_Click
         Me.SplitContainer2.Panel2.Controls.Remove(lb)
+        lb.Dispose()
         Dim mdw As Object = obj1C.CreateObject("MetaDataWork")
         If Microsoft.VisualBasic.Left(Params.FocusedItem.SubItems(1).Text, 9) = "Документ." Then
             Dim doc As Object = obj1C.CreateObject(Params.FocusedItem.SubItems(1).Text)
             ' The value and representation change only when Choose returns 1. Otherwise the old
-            ' ones are kept.
+            ' type, value and representation are kept.
             If doc.Choose("Выберите документ", "") = 1 Then
                 Params.FocusedItem.SubItems(2).Text = EM.Doc2IdStr(doc)
                 Params.FocusedItem.SubItems(3).Text = EM.Str(doc)
+            Else
+                Params.FocusedItem.SubItems(1).Text = oldType
             End If
         Else
             Dim val As Object = EM.GetVal(Params.FocusedItem.SubItems(1).Text)

@@ -47,6 +47,11 @@ Public Class ParameterTests
         ChooseType(f, 0, "Строка")
         Assert.Equal("pName|Строка|Стол|Стол", Shown(f.Params).Split(vbLf)(1))
         Assert.Equal("Стол", Run(f).Split(vbLf)(1))
+        ' Cancelling the document chooser keeps the old type with its value.
+        Answer("", "Отмена")
+        ChooseType(f, 0, "Документ.Счет")
+        Assert.Equal("pName|Строка|Стол|Стол", Shown(f.Params).Split(vbLf)(1))
+        Assert.Equal("Стол", Run(f).Split(vbLf)(1))
         f.Close()
     End Sub
 
