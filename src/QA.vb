@@ -142,7 +142,7 @@ Partial Public Class QA
         Params.Items.Remove(Params.FocusedItem)
     End Sub
     Private Sub Params_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Params.MouseDoubleClick
-        Dim val As Integer
+        Dim Indx As Integer
         Dim lb As New ListBox
         lb.Size = New Size(Params.Width, 100)
         lb.Location = New Point(0, Params.Top + Params.FocusedItem.Position.Y + Params.FocusedItem.Font.Height)
@@ -153,8 +153,8 @@ Partial Public Class QA
         lb.Items.Add("Дата")
         lb.Items.Add("Строка")
         Dim MetaDt As Object = obj1C.MetaData()
-        For val = 1 To MetaDt.Документ
-            lb.Items.Add("Документ." & MetaDt.Документ(val).Идентификатор)
+        For Indx = 1 To MetaDt.Документ
+            lb.Items.Add("Документ." & MetaDt.Документ(Indx).Идентификатор)
         Next
         lb.EndUpdate()
         ' If the current type is not in the list, FindStringExact returns -1 and nothing is
@@ -201,20 +201,20 @@ Partial Public Class QA
     End Function
 
     Private Sub ColorWord(ByRef txt As String, ByRef uct As String, ByVal KeyWord As String)
-        Dim b As Boolean
+        Dim skip As Boolean
         Dim p As Integer = InStr(uct, KeyWord, CompareMethod.Text)
         While p > 0
-            b = False
+            skip = False
             ' InStr is 1-based and strings are 0-based, so txt(p - 2) is the character before the
             ' match and txt(p + KeyWord.Length - 1) the one after it.
-            If p > 1 Then b = ToSkip(txt(p - 2))
+            If p > 1 Then skip = ToSkip(txt(p - 2))
             ' A keyword already coloured inside a longer one, as UNION in UNION ALL, stays as it is.
-            If p > 5 AndAlso Not b Then b = (Mid(txt, p - 5, 5) = "\cf1 ")
-            If b Then
+            If p > 5 AndAlso Not skip Then skip = (Mid(txt, p - 5, 5) = "\cf1 ")
+            If skip Then
                 p += 1
             Else
-                If (p + KeyWord.Length - 1) < txt.Length Then b = ToSkip(txt(p + KeyWord.Length - 1))
-                If b Then
+                If (p + KeyWord.Length - 1) < txt.Length Then skip = ToSkip(txt(p + KeyWord.Length - 1))
+                If skip Then
                     p += 1
                 Else
                     ' Both strings are edited identically so positions found in uct stay valid in
@@ -315,12 +315,12 @@ Partial Public Class QA
         Else
             ItemIndex = e.ItemIndex
             ' The value table is 1-based: list row 0 is table row 1.
-            Dim yy As Integer = ItemIndex + 1
-            Dim r As Integer
-            Item = New ListViewItem(EM.Str(VT.GetValue(yy, 1)).ToString())
+            Dim row As Integer = ItemIndex + 1
+            Dim column As Integer
+            Item = New ListViewItem(EM.Str(VT.GetValue(row, 1)).ToString())
             With Item
-                For r = 2 To VT.ColumnCount()
-                    .SubItems.Add(EM.Str(VT.GetValue(yy, r)))
+                For column = 2 To VT.ColumnCount()
+                    .SubItems.Add(EM.Str(VT.GetValue(row, column)))
                 Next
             End With
             e.Item = Item
