@@ -134,7 +134,6 @@ Partial Public Class QA
         lvi.SubItems.Add("Строка")
         lvi.SubItems.Add("")
         lvi.SubItems.Add("")
-        lvi = Nothing
 
     End Sub
 
